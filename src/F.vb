@@ -27,6 +27,8 @@ Public Class F
         End Try
         pnlMon.tlpMain.BackColor = Color.Black
         pnlMon.Location = New Point(0, 0)
+        pnlMon._fnameUser = "statmon_user.txt"
+        pnlMon._fnamePref = "statmon_pref.txt"
         pnlMon._init()
 
     End Sub

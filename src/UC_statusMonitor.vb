@@ -4,8 +4,8 @@ Public Class uc_statusMonitor
     Public _tsFileCheck As TimeSpan
     Public _dir, _fname, _shiftName, _shiftStart, _shiftEnd As String
     Public _us() As _cDatUser
-    Public _dlg As EvdeNix.dlg_statMon
-    Public imgPause, imgStart As Image
+    Public _dlg As New EvdeNix.dlg_statMon
+    Public imgPause As Image = My.Resources.btn_scroll_pause, imgStart As Image = My.Resources.btn_scroll_start
     Public _legend As Boolean
     Public _sortByRow As Boolean
     Public _colCount As Integer
@@ -376,8 +376,7 @@ Public Class uc_statusMonitor
             Next
 
             _setcols(_colCount)
-            ' This shows one less than the number of lines read, so 11 lines give 10.
-            lTotal.Text = "Total:  " & (_us.Length - 1).ToString
+            lTotal.Text = "Total:  " & _us.Length.ToString
         End If
 
         _dtCheckLast = Now

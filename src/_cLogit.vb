@@ -150,15 +150,15 @@ Public Class _cGlobal
     End Function
 
     ''' <summary>
-    ''' Bytes 48 to 122 are shown as characters and 1 to 47 and 123 to 255 as &lt;n&gt;, so
-    ''' {27,65,13} gives "&lt;27&gt;A&lt;13&gt;". Byte 0 is dropped without a trace.
+    ''' Bytes 48 to 122 are shown as characters and 0 to 47 and 123 to 255 as &lt;n&gt;, so
+    ''' {27,65,13} gives "&lt;27&gt;A&lt;13&gt;".
     ''' </summary>
     Function _bToSDebug(ByVal pB() As Byte) As String
         Dim s As String = ""
         Try
             For i As Integer = 0 To pB.Length - 1
                 Select Case pB(i)
-                    Case 1 To 47, 123 To 255
+                    Case 0 To 47, 123 To 255
                         s = s & "<" & pB(i).ToString & ">"
                     Case 48 To 122
                         s = s & Chr(pB(i))

@@ -150,9 +150,7 @@ Public Class uc__LRList
     End Function
 
     Public Function _getMaxIdx() As Integer
-
-        ' Returns the count, not the last index: three items give 3.
-        Return codes.Length
+        Return codes.Length - 1
     End Function
 
     Public Function _getCode() As String
@@ -229,6 +227,27 @@ Public Class uc__LRList
         lText.Text = displayVals(idx)
 
     End Sub
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' While an arrow is held it steps again once 500 ms have passed since the last step, then
+        ' every 100 ms. _navLeft and _navRight restart _mousePressDT.
+        If Not _mouseDown Then Exit Sub
+        _mouseDownTS = Now - _mousePressDT
+        If _mouseDownTS.TotalMilliseconds < IIf(_mouseRepCount = 0, 500, 100) Then Exit Sub
+
+        Select Case _mouseLR
+            Case "L"
+                _navLeft()
+                RaiseEvent _selectLeft()
+            Case "R"
+                _navRight()
+                RaiseEvent _selectRight()
+            Case Else
+                Exit Sub
+        End Select
+        _mouseRepCount += 1
+        RaiseEvent _selectChanged()
+    End Sub
+
     Private Sub btnDefESDRight_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnDefESDRight.MouseUp, btnDefESDLeft.MouseUp
         _mouseDown = False
         _mouseLR = ""
