@@ -177,7 +177,7 @@ Partial Class dlg_statMon
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.ClientSize = New System.Drawing.Size(412, 300)
+        Me.ClientSize = New System.Drawing.Size(412, 320)
         Me.ControlBox = False
         Me.Controls.Add(Me.lFontSize)
         Me.Controls.Add(Me.lrFontSize)

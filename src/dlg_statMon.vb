@@ -4,6 +4,7 @@ Public Class dlg_statMon
         If Not Me.Visible Then Exit Sub
 
         ' Filled on the first opening only: _init(codes, displayVals) adds to what a picker holds.
+        ' Each picker's first item is the display's default, shown while nothing is stored.
         If lrFontSize._itemCount = 0 Then
             Dim _sizes() As String = {}
             For i As Integer = 8 To 24
@@ -13,8 +14,8 @@ Public Class dlg_statMon
             lrColumns._init(New String() {"3", "4", "5", "6", "7", "8", "9"})
             lrOrder._init(New String() {"1", "2"}, New String() {"By Row", "By Column"})
             lrNameOrder._init(New String() {"1", "2", "3"}, New String() {"LFM", "FLM", "FML"})
-            lrFN._init(New String() {"0", "1", "2"}, New String() {"None", "Initial", "Full"})
-            lrMN._init(New String() {"0", "1", "2"}, New String() {"None", "Initial", "Full"})
+            lrFN._init(New String() {"1", "2", "0"}, New String() {"Initial", "Full", "None"})
+            lrMN._init(New String() {"1", "2", "0"}, New String() {"Initial", "Full", "None"})
         End If
 
         ' Every opening shows the stored values.

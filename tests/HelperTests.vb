@@ -190,7 +190,7 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub MessageRecordsAndWorkDayEntries()
+    Public Sub MessageRecordsReadIdMessageSenderAndViewed()
         Run(Sub()
                 Dim _m As New EvdeNix._cMsg("260305143015-7|Hello^there|Ann|True")
                 Assert.Equal("260305143015-7", _m.id)
@@ -201,7 +201,12 @@ Public Class HelperTests
                 Assert.Equal("New", New EvdeNix._cMsg("260305143015|Hi|Ann|maybe").viewed)
                 Dim _short As New EvdeNix._cMsg("1|Hi|Ann")
                 Assert.Equal({"", "", "New"}, {_short.id, _short.msg, _short.viewed})
+            End Sub)
+    End Sub
 
+    <Fact>
+    Public Sub WorkDayEntryTakesItsDateFromADateString()
+        Run(Sub()
                 Dim _w As New EvdeNix._cWorkDay("260305143000", "Standup")
                 Assert.Equal(#3/5/2026 2:30:00 PM#, _w._date)
                 Assert.Equal(#3/5/2026 2:30:00 PM#.ToString("h tt"), _w.hr)
