@@ -302,6 +302,11 @@ Public Class uc_statusMonitor
             Exit Sub
         End If
 
+        If Not IO.File.Exists(_dir & _fnamePref) Then
+            F._closeError("Unable to locate data file" & vbCrLf & vbCrLf & _dir & _fnamePref)
+            Exit Sub
+        End If
+
         ' Both files reload when either last-write time differs from the one seen last. The fields
         ' start at Date's default, so the first call always loads.
         If _dtLastUser <> FileSystem.FileDateTime(_dir & _fnameUser) Or _dtLastPref <> FileSystem.FileDateTime(_dir & _fnamePref) Then

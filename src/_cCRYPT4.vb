@@ -46,8 +46,8 @@ Public Class _cCRYPT4
         For a = 1 To len
             'Getting random letter
             Dim r As Integer = Me.rand(48, 90)
-            'This part excludes ":;<=>?@", they are not letters.
-            If r < 58 Or r > 64 Then str += Chr(r)
+            'This part excludes ":;<=>?@", they are not letters, and draws again.
+            If r < 58 Or r > 64 Then str += Chr(r) Else a -= 1
         Next
         'Sending back variables
         Return str
@@ -64,7 +64,7 @@ Public Class _cCRYPT4
         Dim d As Integer
         Dim st As Char
         If pin Is Nothing Then pin = ""
-        If pin.Length <> 4 Or Not IsNumeric(pin) Then pin = "0000"
+        If pin.Length <> 4 Or Not IsNumeric(pin) Or pin Like "*[!0-9]*" Then pin = "0000"
         a = 0
         lendat = 1
         lendat = pin.Length
@@ -185,6 +185,7 @@ Public Class _cCRYPT4
                 Dim padLen As Long
                 Try
                     padLen = CInt(lenstr)
+                    If padLen < 0 Or padLen > 20 Then Return ""
                 Catch ex As Exception
                     Return ""
                 End Try

@@ -9,7 +9,7 @@ Public Class _cCrypt
         '******************
         'Create a new instance
         '******************
-        Me.of_set(theKey)
+        Me.of_setKey(theKey)
 
     End Sub
 
@@ -75,6 +75,7 @@ Public Class _cCrypt
 
         Dim tab As Integer = 0
         numPad = 50 - pw.Length
+        If numPad < 0 Then Return ""
 
         'now add numPad random characters
 
@@ -338,7 +339,8 @@ Public Class _cCrypt
         For i As Integer = 1 To len
             x = rand(48, 90)
             If x = 58 Then
-                'do nothing will skip :
+                'skips : and draws again
+                i -= 1
             Else
                 ret = ret & Chr(x)
             End If

@@ -2,12 +2,12 @@ Public Class _cGlobal
     Public autoRand As New Random(Now.Millisecond)
     <System.Runtime.InteropServices.DllImport("kernel32", ExactSpelling:=True, _
     CharSet:=System.Runtime.InteropServices.CharSet.Ansi, SetLastError:=True)> _
-    Private Shared Function SetLocalTime(ByVal lpSystemTime As SYSTEMTIME) As Long
+    Private Shared Function SetLocalTime(ByVal lpSystemTime As SYSTEMTIME) As Integer
         ' Parameters:
         '    lpSystemTime = SYSTEMTIME structure to be set.  Must be
         '                   a valid SYSTEMTIME.
         ' Return Values:
-        '    Long -- Nonzero indicates success; false indicates failure. 
+        '    Integer -- Nonzero indicates success; false indicates failure. 
     End Function
 
     Public Function _timeSet(ByVal pDT As Date) As Boolean
@@ -78,10 +78,7 @@ Public Class _cGlobal
     ''' </summary>
     Public Function _rand(ByVal ilow As Integer, ByVal ihi As Integer) As Integer
         Dim q As Integer = ilow - 10
-        ' The generator is reseeded from the clock's millisecond, and the 1 ms pause makes
-        ' back-to-back calls start from different seeds.
-        Threading.Thread.Sleep(1)
-        autoRand = New Random(Now.Millisecond)
+        ' Every call draws from the one generator, so back-to-back calls give different numbers.
         While (q < ilow) Or q > ihi
             q = ihi * autoRand.NextDouble
         End While

@@ -192,7 +192,7 @@ Public Class uc__LRList
             End If
         Next
 
-        If idx > displayVals.Length - 1 Then idx = 0
+        If idx < 0 Then idx = 0
         lText.Text = displayVals(idx)
 
     End Sub

@@ -223,6 +223,8 @@ Public Class HelperTests
                 Assert.Equal("Secret42", C.pw_dec(_enc))
                 Assert.False(C.pw_chars("bad-pw"))
                 Assert.Equal("", C.pw_enc("bad-pw"))
+                Assert.Equal("", C.pw_enc(New String("x"c, 51)))
+                Assert.NotEqual(New EvdeNix._cCrypt("abc").encrypt("plain text"), New EvdeNix._cCrypt("xyz").encrypt("plain text"))
                 Assert.Equal("plain text", C.decrypt(C.encrypt("plain text")))
                 Assert.DoesNotContain(":", C.randFill(50))
 
@@ -233,6 +235,7 @@ Public Class HelperTests
                 Assert.Equal("", CR.pw_dec("short"))
                 Assert.Equal("4096", CR.pin_dec(CR.pin_enc("4096")))
                 Assert.Equal(CR.pin_enc("0000"), CR.pin_enc("12a4"))
+                Assert.Equal(CR.pin_enc("0000"), CR.pin_enc("1.23"))
                 Assert.Equal("0000", CR.pin_dec("12345"))
                 Assert.Matches("^[0-9A-Z]*$", CR.randFill(30))
                 For n As Integer = 1 To 20

@@ -88,6 +88,11 @@ Public Class OptionsDialogTests
                                Assert.Equal("LFM", _lr._getText)
                                Assert.Equal(2, _lr._getMaxIdx)
                                Assert.Equal(3, _lr._itemCount)
+                               ' Text that is in no entry: the left arrow selects the first one.
+                               _lr.lText.Text = ""
+                               Press(_lr.btnDefESDLeft)
+                               Release(_lr.btnDefESDLeft)
+                               Assert.Equal("LFM", _lr._getText)
 
                                _lr._initFont(12)
                                Assert.Equal(12, _lr.lText.Font.Size)

@@ -100,6 +100,15 @@ Public Class StatusDisplayTests
                     Pump(4000, Function() _f.IsDisposed)
                     Assert.True(_f.IsDisposed)
                     Assert.Contains("statmon_user.txt", Messages(0))
+
+                    ' The preference file going missing while the display runs.
+                    WriteData(People, Pref)
+                    _f = Restart()
+                    Messages.Clear()
+                    File.Delete(Path.Combine(DataDir, "statmon_pref.txt"))
+                    Pump(4000, Function() _f.IsDisposed)
+                    Assert.True(_f.IsDisposed)
+                    Assert.Contains("statmon_pref.txt", Messages(0))
                 Finally
                     WriteData(People, Pref)
                 End Try

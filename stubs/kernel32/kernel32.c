@@ -18,7 +18,7 @@ static int daysInMonth(int year, int month)
     return month == 2 && leap ? 29 : days[month - 1];
 }
 
-long SetLocalTime(const SYSTEMTIME *t)
+int SetLocalTime(const SYSTEMTIME *t)
 {
     const char *path = getenv("SETLOCALTIME_FILE");
     FILE *f;
