@@ -205,8 +205,8 @@ Public Class uc_statusMonitor
     End Sub
 
     ''' <summary>
-    ''' _dispFN controls the .ln field and _dispMN the .mn field, while .fn is always shown in full.
-    ''' Each part ends with a space: FLM with both set to initial and fn "Ab", ln "Cd", mn "Ef"
+    ''' The family name (.ln) is always shown in full; _dispFN and _dispMN set how .fn and .mn show.
+    ''' Each part ends with a space: FLM with both set to initial and ln "Ab", fn "Cd", mn "Ef"
     ''' gives "C Ab E ".
     ''' </summary>
     Private Function _getName(ByVal pN As Integer) As String
@@ -214,29 +214,29 @@ Public Class uc_statusMonitor
         Select Case _dispNameOrder
             Case dispNameOrder.FLM
                 Select Case _dispFN
-                    Case dispNamStyle.initial : _s &= Mid(_us(pN).ln, 1, 1) & " "
-                    Case dispNamStyle.full : _s &= _us(pN).ln & " "
+                    Case dispNamStyle.initial : _s &= Mid(_us(pN).fn, 1, 1) & " "
+                    Case dispNamStyle.full : _s &= _us(pN).fn & " "
                 End Select
-                _s &= _us(pN).fn & " "
+                _s &= _us(pN).ln & " "
                 Select Case _dispMN
                     Case dispNamStyle.initial : _s &= Mid(_us(pN).mn, 1, 1) & " "
                     Case dispNamStyle.full : _s &= _us(pN).mn & " "
                 End Select
             Case dispNameOrder.FML
                 Select Case _dispFN
-                    Case dispNamStyle.initial : _s &= Mid(_us(pN).ln, 1, 1) & " "
-                    Case dispNamStyle.full : _s &= _us(pN).ln & " "
+                    Case dispNamStyle.initial : _s &= Mid(_us(pN).fn, 1, 1) & " "
+                    Case dispNamStyle.full : _s &= _us(pN).fn & " "
                 End Select
                 Select Case _dispMN
                     Case dispNamStyle.initial : _s &= Mid(_us(pN).mn, 1, 1) & " "
                     Case dispNamStyle.full : _s &= _us(pN).mn & " "
                 End Select
-                _s &= _us(pN).fn & " "
+                _s &= _us(pN).ln & " "
             Case dispNameOrder.LFM
-                _s &= _us(pN).fn & " "
+                _s &= _us(pN).ln & " "
                 Select Case _dispFN
-                    Case dispNamStyle.initial : _s &= Mid(_us(pN).ln, 1, 1) & " "
-                    Case dispNamStyle.full : _s &= _us(pN).ln & " "
+                    Case dispNamStyle.initial : _s &= Mid(_us(pN).fn, 1, 1) & " "
+                    Case dispNamStyle.full : _s &= _us(pN).fn & " "
                 End Select
                 Select Case _dispMN
                     Case dispNamStyle.initial : _s &= Mid(_us(pN).mn, 1, 1) & " "
