@@ -11,7 +11,6 @@ Public Class uc_statusMonitor
     Public _colCount As Integer
     Public _dispFN, _dispMN As dispNamStyle
     Public _dispNameOrder As dispNameOrder
-    Public sss As String
     
     Public Enum dispNamStyle
         none = 0
@@ -79,8 +78,6 @@ Public Class uc_statusMonitor
             ' Values below 3, including a failed read that leaves 0, fall back to 4.
             If _colCount < 3 Then _colCount = 4
             F.R.write("statmoncolcount", _colCount.ToString)
-
-            sss = F.R.read("statmondispnameorder")
 
             Select Case F.R.read("statmondispnameorder")
                 Case "2" : _dispNameOrder = dispNameOrder.FLM
