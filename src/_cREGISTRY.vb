@@ -9,10 +9,9 @@ Public Class _cREGISTRY
     'Registry Tree is straight from HKEY_CURRENT_USER!
     Public Const regTree As String = "Software\TEAM5_SD\"
     ''' <summary>
-    ''' Must name the same key as regTree, plus the hive that Registry.SetValue and GetValue need in
-    ''' a full path.
+    ''' regTree with the hive that Registry.SetValue and GetValue need in a full path.
     ''' </summary>
-    Public Const regKey As String = "HKEY_CURRENT_USER\Software\TEAM5_SD\"
+    Public Const regKey As String = "HKEY_CURRENT_USER\" & regTree
 
 #Region "Methods"
     'Quick Compare -- >reg key string and value to check against
