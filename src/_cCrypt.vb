@@ -1,7 +1,3 @@
-Imports System
-Imports System.Security.Cryptography
-Imports System.Text.RegularExpressions
-
 Public Class _cCrypt
     Public autoRand As New Random()
 
@@ -21,9 +17,7 @@ Public Class _cCrypt
         Me.of_set(sDec)
 
         'Set encrpted to get proper return content
-        Dim s As String = Me.of_getEncrypted()
-
-        Return s
+        Return Me.of_getEncrypted()
 
     End Function
 
@@ -31,8 +25,7 @@ Public Class _cCrypt
         '********
         'Calls deccrypt with single parm
         '********
-        Dim s As String = Me.of_decrypt(sEnc)
-        Return s
+        Return Me.of_decrypt(sEnc)
     End Function
 
     Public Function pw_enc(ByVal pw As String) As String
@@ -83,7 +76,6 @@ Public Class _cCrypt
             seed = CInt(Now.ToString("fff"))
             pw = Chr(rand(33, 126)) & pw
             Do While seed = CInt(Now.ToString("fff"))
-                seed = seed
             Loop
 
         Next
@@ -179,17 +171,13 @@ Public Class _cCrypt
 #Region "crypt_decrypt"
 
     Private Function of_decrypt(ByVal theStr As String) As String
-        Dim i As Integer, j As Integer
-        Dim ret As String = ""
         If IsNothing(theStr) Then Return ""
         If theStr = "" Then Return ""
 
         Dim c As String = ""
-        Dim r As String = ""
 
         Dim kp As Integer = 0
         Dim ep As Integer = 0
-        Dim kc As Integer = 0
         Dim ec As Integer = 0
         Dim ev As Integer = 0
         Dim kv As Integer = 0
@@ -199,8 +187,6 @@ Public Class _cCrypt
         is_encrypted = theStr
         'kp = matchsCode position
         kp = 1
-        ' kc = matchKey position
-        kc = is_key.length
         'ep = encrypt_pos
         'the encrypted code string that we are decoding
         ep = is_encrypted.length
@@ -223,9 +209,7 @@ Public Class _cCrypt
             End If
         Next
 
-        ret = is_raw
-
-        Return ret
+        Return is_raw
 
     End Function
 
@@ -242,9 +226,6 @@ Public Class _cCrypt
     End Function
 
     Private Function of_set(ByVal theStr As String) As String
-        '#10 checked
-        Dim i As Integer, j As Integer
-        Dim newS As String = ""
         Dim kp As Integer = 0
         Dim ep As Integer = 0
         Dim kc As Integer = 0
@@ -254,8 +235,6 @@ Public Class _cCrypt
         Dim c As String = ""
 
 
-        ' Get existing for return
-        newS = is_raw
         is_raw = theStr
 
         kp = 1
