@@ -65,8 +65,6 @@ Public Class _cCRYPT4
         Dim st As Char
         If pin Is Nothing Then pin = ""
         If pin.Length <> 4 Or Not IsNumeric(pin) Or pin Like "*[!0-9]*" Then pin = "0000"
-        a = 0
-        lendat = 1
         lendat = pin.Length
         For a = 1 To lendat
             d = CInt(Mid(pin, a, 1))
@@ -105,8 +103,6 @@ Public Class _cCRYPT4
         If pinenc Is Nothing Then pinenc = ""
         'If pin is not 4 length a valid pin the must return invalid code
         If pinenc.Length <> 4 Then Return "0000"
-        posi = 0
-        lendat = 1
         lendat = pinenc.Length
         For posi = 1 To lendat
             d = Asc(Mid(pinenc, posi, 1))
@@ -137,9 +133,6 @@ Public Class _cCRYPT4
 #End Region
 
     Public Function pw_dec(ByVal pw As String) As String
-        Dim pwencrypted As String
-        'Keeping encrypted
-        pwencrypted = pw
         'Decrypting the password
         pw = of_decrypt(pw)
         'This function will remove the random numbers padded
@@ -292,7 +285,7 @@ Public Class _cCRYPT4
         'First assign the key
         Call of_setkey(thekey)
         'Then return the decrypted string
-        Return of_decrypt(CObj(thetext))
+        Return of_decrypt(thetext)
     End Function
 
     'This function will return the string encrypted
