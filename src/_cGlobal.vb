@@ -167,13 +167,11 @@ Public Class _cGlobal
     End Function
 
     Function dt1201(ByVal pDate As Date) As Date
-        Dim dt As New Date(pDate.Year, pDate.Month, pDate.Day, 0, 0, 1)
-        Return dt
+        Return New Date(pDate.Year, pDate.Month, pDate.Day, 0, 0, 1)
     End Function
 
     Function dtFirst() As Date
-        Dim dt As New Date(2003, 1, 1, 0, 0, 1)
-        Return dt
+        Return New Date(2003, 1, 1, 0, 0, 1)
     End Function
 
     Function dtsToDt(ByVal pS As String) As Date
@@ -213,8 +211,6 @@ Public Class _cGlobal
     End Function
 
     Function ds_to_d(ByVal pDs As String) As Date
-        Dim q As Date
-
         If pDs.Length <> 6 Then
             Return dtFirst()
         End If
@@ -224,9 +220,7 @@ Public Class _cGlobal
 
         ' The length and IsNumeric checks do not cover an impossible month or day, which still
         ' throws here.
-        q = New Date(CInt("20" & Left(pDs, 2)), CInt(Mid(pDs, 3, 2)), CInt(Right(pDs, 2)), 0, 0, 0)
-
-        Return q
+        Return New Date(CInt("20" & Left(pDs, 2)), CInt(Mid(pDs, 3, 2)), CInt(Right(pDs, 2)), 0, 0, 0)
     End Function
 
     Function ymdhms(ByVal pdt As Date) As String
@@ -358,7 +352,7 @@ Public Class _cGlobal
     End Sub
 
     Sub aAddDt(ByRef dts() As Date, ByVal dt As Date)
-        If dts Is Nothing = True Then
+        If dts Is Nothing Then
             ReDim dts(-1)
         End If
         ReDim Preserve dts(0 To dts.Length)
@@ -366,7 +360,7 @@ Public Class _cGlobal
     End Sub
 
     Sub aAdd(ByRef s() As String, ByVal str As String)
-        If s Is Nothing = True Then
+        If s Is Nothing Then
             ReDim s(-1)
         End If
         ReDim Preserve s(0 To s.Length)
