@@ -24,8 +24,8 @@ Partial Class uc__LRList
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.lText = New System.Windows.Forms.Label
-        Me.btnDefESDLeft = New System.Windows.Forms.Label
-        Me.btnDefESDRight = New System.Windows.Forms.Label
+        Me.btnLeft = New System.Windows.Forms.Label
+        Me.btnRight = New System.Windows.Forms.Label
         Me.tlp = New System.Windows.Forms.TableLayoutPanel
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.tlp.SuspendLayout()
@@ -44,28 +44,28 @@ Partial Class uc__LRList
         Me.lText.TabIndex = 5
         Me.lText.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'btnDefESDLeft
+        'btnLeft
         '
-        Me.btnDefESDLeft.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnDefESDLeft.Image = Global.EvdeNix.My.Resources.Resources.btn_arrowLeft
-        Me.btnDefESDLeft.Location = New System.Drawing.Point(0, 0)
-        Me.btnDefESDLeft.Margin = New System.Windows.Forms.Padding(0)
-        Me.btnDefESDLeft.Name = "btnDefESDLeft"
-        Me.btnDefESDLeft.Size = New System.Drawing.Size(48, 46)
-        Me.btnDefESDLeft.TabIndex = 4
-        Me.btnDefESDLeft.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btnLeft.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnLeft.Image = Global.EvdeNix.My.Resources.Resources.btn_arrowLeft
+        Me.btnLeft.Location = New System.Drawing.Point(0, 0)
+        Me.btnLeft.Margin = New System.Windows.Forms.Padding(0)
+        Me.btnLeft.Name = "btnLeft"
+        Me.btnLeft.Size = New System.Drawing.Size(48, 46)
+        Me.btnLeft.TabIndex = 4
+        Me.btnLeft.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'btnDefESDRight
+        'btnRight
         '
-        Me.btnDefESDRight.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnDefESDRight.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnDefESDRight.Image = Global.EvdeNix.My.Resources.Resources.btn_arrowRight
-        Me.btnDefESDRight.Location = New System.Drawing.Point(219, 0)
-        Me.btnDefESDRight.Margin = New System.Windows.Forms.Padding(0)
-        Me.btnDefESDRight.Name = "btnDefESDRight"
-        Me.btnDefESDRight.Size = New System.Drawing.Size(48, 46)
-        Me.btnDefESDRight.TabIndex = 3
-        Me.btnDefESDRight.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btnRight.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnRight.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnRight.Image = Global.EvdeNix.My.Resources.Resources.btn_arrowRight
+        Me.btnRight.Location = New System.Drawing.Point(219, 0)
+        Me.btnRight.Margin = New System.Windows.Forms.Padding(0)
+        Me.btnRight.Name = "btnRight"
+        Me.btnRight.Size = New System.Drawing.Size(48, 46)
+        Me.btnRight.TabIndex = 3
+        Me.btnRight.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'tlp
         '
@@ -74,8 +74,8 @@ Partial Class uc__LRList
         Me.tlp.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.tlp.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 48.0!))
         Me.tlp.Controls.Add(Me.lText, 1, 0)
-        Me.tlp.Controls.Add(Me.btnDefESDRight, 2, 0)
-        Me.tlp.Controls.Add(Me.btnDefESDLeft, 0, 0)
+        Me.tlp.Controls.Add(Me.btnRight, 2, 0)
+        Me.tlp.Controls.Add(Me.btnLeft, 0, 0)
         Me.tlp.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tlp.Location = New System.Drawing.Point(0, 0)
         Me.tlp.Margin = New System.Windows.Forms.Padding(0)
@@ -103,8 +103,8 @@ Partial Class uc__LRList
 
     End Sub
     Friend WithEvents lText As System.Windows.Forms.Label
-    Friend WithEvents btnDefESDLeft As System.Windows.Forms.Label
-    Friend WithEvents btnDefESDRight As System.Windows.Forms.Label
+    Friend WithEvents btnLeft As System.Windows.Forms.Label
+    Friend WithEvents btnRight As System.Windows.Forms.Label
     Friend WithEvents tlp As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
 

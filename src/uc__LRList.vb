@@ -40,8 +40,8 @@ Public Class uc__LRList
             Me.BackColor = Color.Transparent '-- want panels underneath to draw through transparent
             ' Images are picked from the height before it is snapped to 32 or 48, so a control
             ' under 40 high gets the small arrows.
-            btnDefESDRight.Image = IIf(Me.Height < 40, My.Resources.btn_arrowRight_small, My.Resources.btn_arrowRight)
-            btnDefESDLeft.Image = IIf(Me.Height < 40, My.Resources.btn_arrowLeft_small, My.Resources.btn_arrowLeft)
+            btnRight.Image = IIf(Me.Height < 40, My.Resources.btn_arrowRight_small, My.Resources.btn_arrowRight)
+            btnLeft.Image = IIf(Me.Height < 40, My.Resources.btn_arrowLeft_small, My.Resources.btn_arrowLeft)
 
             ' Snaps any design height to 32 or 48 (46 becomes 48). The column checks below then
             ' see the new height and take the same branch.
@@ -166,7 +166,7 @@ Public Class uc__LRList
         Return lText.Text
     End Function
 
-    Private Sub btnDefESDLeft_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefESDLeft.MouseDown
+    Private Sub btnLeft_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeft.MouseDown
         _navLeft()
         _mouseRepCount = 0
 
@@ -197,7 +197,7 @@ Public Class uc__LRList
 
     End Sub
 
-    Private Sub btnDefESDRight_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefESDRight.MouseDown
+    Private Sub btnRight_MouseDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRight.MouseDown
         _navRight()
         _mouseRepCount = 0
 
@@ -248,7 +248,7 @@ Public Class uc__LRList
         RaiseEvent _selectChanged()
     End Sub
 
-    Private Sub btnDefESDRight_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnDefESDRight.MouseUp, btnDefESDLeft.MouseUp
+    Private Sub btnArrow_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnRight.MouseUp, btnLeft.MouseUp
         _mouseDown = False
         _mouseLR = ""
         _mouseRepCount = 0

@@ -5,8 +5,8 @@ Public Class OptionsDialogTests
     End Function
 
     Private Shared Sub StepRight(ByVal pLR As EvdeNix.uc__LRList)
-        Press(pLR.btnDefESDRight)
-        Release(pLR.btnDefESDRight)
+        Press(pLR.btnRight)
+        Release(pLR.btnRight)
     End Sub
 
     <Fact>
@@ -58,16 +58,16 @@ Public Class OptionsDialogTests
                 AddHandler _lr._selectChanged, Sub() _changes += 1
                 WhileModal(Sub()
                                _lr._setCode("1")
-                               Press(_lr.btnDefESDLeft)
-                               Release(_lr.btnDefESDLeft)
+                               Press(_lr.btnLeft)
+                               Release(_lr.btnLeft)
                                Assert.Equal("3", _lr._getCode)
                                StepRight(_lr)
                                Assert.Equal("1", _lr._getCode)
                                Assert.Equal({1, 1, 2}, {_lefts, _rights, _changes})
 
-                               Press(_lr.btnDefESDRight)
+                               Press(_lr.btnRight)
                                Pump(1000)
-                               Release(_lr.btnDefESDRight)
+                               Release(_lr.btnRight)
                                Dim _held As Integer = _rights
                                Assert.InRange(_held, 3, 12)
                                Assert.Equal(_lefts + _rights, _changes)
@@ -90,8 +90,8 @@ Public Class OptionsDialogTests
                                Assert.Equal(3, _lr._itemCount)
                                ' Text that is in no entry: the left arrow selects the first one.
                                _lr.lText.Text = ""
-                               Press(_lr.btnDefESDLeft)
-                               Release(_lr.btnDefESDLeft)
+                               Press(_lr.btnLeft)
+                               Release(_lr.btnLeft)
                                Assert.Equal("LFM", _lr._getText)
 
                                _lr._initFont(12)
